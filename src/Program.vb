@@ -1,0 +1,5 @@
+Module Program
+    Sub Main()
+        Application.Run(New frm_Main())
+    End Sub
+End Module
