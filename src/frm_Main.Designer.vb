@@ -113,6 +113,7 @@ Partial Class frm_Main
         Me.TxbOutput.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TxbOutput.ContextMenuStrip = Me.CmsOutput
         Me.TxbOutput.Font = New System.Drawing.Font("Courier New", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TxbOutput.Location = New System.Drawing.Point(3, 1)
         Me.TxbOutput.Multiline = True

@@ -174,8 +174,9 @@ Public Class frm_Main
         sw = New EventRaisingStreamWriter(Output)
         AddHandler sw.StringWritten, AddressOf oTickHnd
 
-        ' set IO Steering
-        engine.Runtime.IO.SetOutput(Output, sw)
+        ' set IO Steering: IronPython 3 writes the script's output to the stream, so it gets the
+        ' writer's own stream, which raises StringWritten with what is written.
+        engine.Runtime.IO.SetOutput(sw.BaseStream, sw)
 
 
         ' start Stopwatch
