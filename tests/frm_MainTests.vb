@@ -60,6 +60,14 @@ Public Class frm_MainTests
         WhenShown(Of Form)(Sub(Box) Box.DialogResult = Result)
     End Sub
 
+    ''' <summary>Types the name into the file dialog that opens next and clicks its Open or Save button.</summary>
+    Private Sub AnswerFileDialog(FileName As String, ButtonText As String)
+        WhenShown(Of Form)(Sub(Dialog)
+                               Dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = FileName
+                               Dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = ButtonText).PerformClick()
+                           End Sub)
+    End Sub
+
     <Fact>
     Sub Start_ShowsMainWindowAndDropsMissingSearchPaths()
         Dim Kept = NewFolder()
@@ -100,13 +108,13 @@ Public Class frm_MainTests
         Editor.Text = "print('a')" & vbLf & "print(2+3)"
         Form.MniRun.PerformClick()
 
-        Assert.Equal("a" & vbLf & "5" & vbLf, Form.TxbOutput.Text)
+        Assert.Equal("a" & vbCrLf & "5" & vbCrLf, Form.TxbOutput.Text)
         Assert.Matches("^Ready, ran in \d+\.\d\d sec\.$", Form.TslblStatus.Text)
 
         ' Ctrl+Enter in the editor runs the script too, and adds no line.
         Editor.Text = "print('b')"
         PressKey(Keys.Control Or Keys.Enter)
-        Assert.Equal("b" & vbLf, Form.TxbOutput.Text)
+        Assert.Equal("b" & vbCrLf, Form.TxbOutput.Text)
         Assert.Equal("print('b')", Editor.Text)
     End Sub
 
@@ -117,7 +125,7 @@ Public Class frm_MainTests
 
         Editor.Text = "print('before')" & vbLf & "1/0"
         Form.MniRun.PerformClick()
-        Assert.StartsWith("before" & vbLf, Form.TxbOutput.Text)
+        Assert.StartsWith("before" & vbCrLf, Form.TxbOutput.Text)
         Assert.Contains("divide by zero", Form.TxbOutput.Text)
 
         ' The line counts the editor's lines, not the import lines put before them.
@@ -164,7 +172,7 @@ Public Class frm_MainTests
         Assert.Contains(Saved, File.ReadAllText(SettingsFile))
 
         WhenShown(Of frm_ImportPaths_Edit)(Sub(Dialog)
-                                               Dialog.SearchPaths = Modules & vbCrLf & "/no/such/folder"
+                                               Dialog.SearchPaths = Modules & vbLf & "/no/such/folder"
                                                Dialog.OkButton.PerformClick()
                                            End Sub)
         Form.MniConfigureImportPaths.PerformClick()
@@ -175,7 +183,7 @@ Public Class frm_MainTests
 
         Editor.Text = "import mymod" & vbLf & "print(mymod.X)"
         Form.MniRun.PerformClick()
-        Assert.Equal("42" & vbLf, Form.TxbOutput.Text)
+        Assert.Equal("42" & vbCrLf, Form.TxbOutput.Text)
     End Sub
 
     <Fact>
@@ -198,6 +206,27 @@ Public Class frm_MainTests
 
         Form.MniExit.PerformClick()
         Assert.False(Form.Visible)
+    End Sub
+
+    <Fact>
+    Sub SaveAndOpen_WriteAndLoadTheScript()
+        Dim Script = Path.Combine(ConfigFolder, "script.py")
+        Form.Show()
+
+        ' A new document goes to Save As.
+        Editor.Text = "print(1)"
+        AnswerFileDialog(Script, "Save")
+        Form.MniSave.PerformClick()
+        Assert.Equal(("print(1)", "QuickPy IDE - " & Script), (File.ReadAllText(Script), Form.Text))
+
+        Editor.Text = "print(2)"
+        Form.MniSave.PerformClick()
+        Assert.Equal(("print(2)", "QuickPy IDE - " & Script), (File.ReadAllText(Script), Form.Text))
+
+        Form.MniNew.PerformClick()
+        AnswerFileDialog(Script, "Open")
+        Form.MniOpen.PerformClick()
+        Assert.Equal(("print(2)", "QuickPy IDE - " & Script), (Editor.Text, Form.Text))
     End Sub
 
     <Fact>
