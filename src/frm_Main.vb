@@ -263,7 +263,7 @@ Public Class frm_Main
 
         End If
 
-        Return True
+        Return obj_Result
 
     End Function
 

@@ -230,6 +230,18 @@ Public Class frm_MainTests
     End Sub
 
     <Fact>
+    Sub New_KeepsTheTextWhenSavingFails()
+        Form.Show()
+        AnswerFileDialog("/proc/version", "Open")
+        Form.MniOpen.PerformClick()
+        Editor.Text = "changed"
+
+        AnswerSaveQuestion(DialogResult.Yes)
+        Form.MniNew.PerformClick()
+        Assert.Equal("changed", Editor.Text)
+    End Sub
+
+    <Fact>
     Sub About_OpensAndCloses()
         Form.Show()
         Dim Shown = ""
