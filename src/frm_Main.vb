@@ -185,7 +185,13 @@ Public Class frm_Main
 
         ' execute
         Try
-            Dim result = engine.Execute(sys_Code)
+            Try
+                Dim result = engine.Execute(sys_Code)
+            Finally
+                ' IronPython 3 buffers a line that is not ended; shutting the runtime down writes it
+                ' out before any error text is added.
+                engine.Runtime.Shutdown()
+            End Try
 
         Catch synize As Microsoft.Scripting.SyntaxErrorException
             ' Subtracts the prepended lines so the reported line matches the editor.

@@ -123,10 +123,9 @@ Public Class frm_MainTests
         SaveSearchPaths(NewFolder())
         Form.Show()
 
-        Editor.Text = "print('before')" & vbLf & "1/0"
+        Editor.Text = "print('before')" & vbLf & "print('unended', end='')" & vbLf & "1/0"
         Form.MniRun.PerformClick()
-        Assert.StartsWith("before" & vbCrLf, Form.TxbOutput.Text)
-        Assert.Contains("divide by zero", Form.TxbOutput.Text)
+        Assert.StartsWith("before" & vbCrLf & "unendedAttempted to divide by zero", Form.TxbOutput.Text)
 
         ' The line counts the editor's lines, not the import lines put before them.
         Editor.Text = "x = 1" & vbLf & "def (:"
