@@ -25,16 +25,16 @@ End Class
 Public Class ctl_MKTextBox
     Inherits TextBox
 
-    ''' <summary>
-    ''' The text with Windows line breaks, which QuickPy splits on vbCr; under Mono a line typed into
-    ''' the box ends in a bare line feed.
-    ''' </summary>
     ''' <summary>Under Mono the box's own edit menu is shown ahead of its ContextMenuStrip; this drops it.</summary>
     Protected Overrides Sub OnContextMenuStripChanged(e As EventArgs)
         ContextMenu = Nothing
         MyBase.OnContextMenuStripChanged(e)
     End Sub
 
+    ''' <summary>
+    ''' The text with Windows line breaks, which QuickPy splits on vbCr; under Mono a line typed into
+    ''' the box ends in a bare line feed.
+    ''' </summary>
     Public Overrides Property Text As String
         Get
             Return System.Text.RegularExpressions.Regex.Replace(MyBase.Text, "(?<!\r)\n", vbCrLf)
