@@ -232,6 +232,11 @@ Public Class frm_Main
     Private Sub mni_Open_Click(sender As System.Object, e As System.EventArgs) Handles MniOpen.Click
         Dim sFilename As String
 
+        ' Like New and Close, Open first offers to save the changes.
+        If Check_on_Save() = Windows.Forms.DialogResult.Cancel Then
+            Exit Sub
+        End If
+
         sFilename = cls_MKFileSupport.OpenFile("Py-Files", ".py", 0, "", "")
 
         If System.IO.File.Exists(sFilename) Then

@@ -222,8 +222,12 @@ Public Class frm_MainTests
         Form.MniSave.PerformClick()
         Assert.Equal(("print(2)", "QuickPy IDE - " & Script), (File.ReadAllText(Script), Form.Text))
 
-        Form.MniNew.PerformClick()
-        AnswerFileDialog(Script, "Open")
+        ' Open first asks whether to save the changes.
+        Editor.Text = "print(3)"
+        WhenShown(Of Form)(Sub(Question)
+                               AnswerFileDialog(Script, "Open")
+                               Question.DialogResult = DialogResult.No
+                           End Sub)
         Form.MniOpen.PerformClick()
         Assert.Equal(("print(2)", "QuickPy IDE - " & Script), (Editor.Text, Form.Text))
     End Sub
