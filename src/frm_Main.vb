@@ -213,13 +213,14 @@ Public Class frm_Main
 
 
     Private Sub Manual_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles fctb.KeyDown
-        ' Ctrl+Enter runs the script. SuppressKeyPress keeps the newline out of the editor.
+        ' Ctrl+Enter runs the script. SuppressKeyPress keeps the newline out of the editor. While a
+        ' script runs the menu is disabled, and the key starts no second run.
         Select Case e.Control
             Case True
                 Select Case e.KeyCode
                     Case Keys.Enter
                         e.SuppressKeyPress = True
-                        cmd_Execute()
+                        If Me.MnsMain.Enabled Then cmd_Execute()
 
                 End Select
         End Select

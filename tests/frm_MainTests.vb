@@ -116,6 +116,17 @@ Public Class frm_MainTests
         PressKey(Keys.Control Or Keys.Enter)
         Assert.Equal("b" & vbCrLf, Form.TxbOutput.Text)
         Assert.Equal("print('b')", Editor.Text)
+
+        ' Ctrl+Enter while a script runs starts no second run.
+        Editor.Text = "import time; time.sleep(0.5); print('c')"
+        Dim Press As New Timer With {.Interval = 100}
+        AddHandler Press.Tick, Sub()
+                                   Press.Dispose()
+                                   PressKey(Keys.Control Or Keys.Enter)
+                               End Sub
+        Press.Start()
+        PressKey(Keys.Control Or Keys.Enter)
+        Assert.Equal("c" & vbCrLf, Form.TxbOutput.Text)
     End Sub
 
     <Fact>
