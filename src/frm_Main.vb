@@ -87,9 +87,9 @@ Public Class frm_Main
 
             For Each sline In arSearchPaths
                 If IO.Directory.Exists(sline.Trim()) = True Then
-                    ' The raw string keeps backslashes in Windows paths from being read as
-                    ' escapes.
-                    result &= "sys.path.append(r""" & sline.Trim() & """)" & vbNewLine
+                    ' Doubled backslashes keep Windows paths, also one that ends in a backslash
+                    ' such as a drive root, from being read as escapes.
+                    result &= "sys.path.append(""" & sline.Trim().Replace("\", "\\") & """)" & vbNewLine
                 End If
             Next sline
 

@@ -182,7 +182,8 @@ Public Class frm_MainTests
         Assert.Contains(Saved, File.ReadAllText(SettingsFile))
 
         WhenShown(Of frm_ImportPaths_Edit)(Sub(Dialog)
-                                               Dialog.SearchPaths = Modules & vbLf & "/no/such/folder"
+                                               ' A folder may end in a backslash, as a drive root does.
+                                               Dialog.SearchPaths = Modules & "\" & vbLf & "/no/such/folder"
                                                Dialog.OkButton.PerformClick()
                                            End Sub)
         Form.MniConfigureImportPaths.PerformClick()
