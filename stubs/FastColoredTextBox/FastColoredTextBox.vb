@@ -62,8 +62,13 @@ Public Class FastColoredTextBox
         RaiseEvent TextChanged(Me, New TextChangedEventArgs(New Range(Me, First, If(Last < 0, NewText.Length, Last))))
     End Sub
 
+    ''' <summary>The key whose KeyDown is being handled.</summary>
+    Private KeyDownArgs As KeyEventArgs
+
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+        KeyDownArgs = e
         MyBase.OnKeyDown(e)
+        KeyDownArgs = Nothing
         If e.KeyCode <> Keys.Enter OrElse e.Handled Then Return
 
         ' The new line takes the indent of the line that Enter ends, shifted as the handler asks.
@@ -72,6 +77,18 @@ Public Class FastColoredTextBox
         RaiseEvent AutoIndentNeeded(Me, Args)
         e.SuppressKeyPress = True
         SelectedText = vbLf & Space(Args.LineText.Length - Args.LineText.TrimStart().Length + Args.ShiftNextLines)
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono a KeyDown handler that pumps messages, as a run does, gets its key's character
+    ''' before Mono knows that the handler suppressed it, so it is dropped here.
+    ''' </summary>
+    Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+        If KeyDownArgs IsNot Nothing AndAlso KeyDownArgs.SuppressKeyPress Then
+            KeyDownArgs = Nothing
+            e.Handled = True
+        End If
+        MyBase.OnKeyPress(e)
     End Sub
 
     ''' <summary>Shows the characters from First to Last in the colour and font of their styles.</summary>
