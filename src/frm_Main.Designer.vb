@@ -141,7 +141,7 @@ Partial Class frm_Main
         '
         'MniNew
         '
-        Me.MniNew.Image = Global.Payload.Images.page_white
+        Me.MniNew.Image = Global.QuickPy.My.Resources.Resources.page_white
         Me.MniNew.Name = "mni_New"
         Me.MniNew.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
         Me.MniNew.Size = New System.Drawing.Size(248, 22)
@@ -149,7 +149,7 @@ Partial Class frm_Main
         '
         'MniOpen
         '
-        Me.MniOpen.Image = Global.Payload.Images.folder
+        Me.MniOpen.Image = Global.QuickPy.My.Resources.Resources.folder
         Me.MniOpen.Name = "mni_Open"
         Me.MniOpen.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
         Me.MniOpen.Size = New System.Drawing.Size(248, 22)
@@ -157,7 +157,7 @@ Partial Class frm_Main
         '
         'MniSave
         '
-        Me.MniSave.Image = Global.Payload.Images.disk
+        Me.MniSave.Image = Global.QuickPy.My.Resources.Resources.disk
         Me.MniSave.Name = "mni_Save"
         Me.MniSave.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
         Me.MniSave.Size = New System.Drawing.Size(248, 22)
@@ -165,7 +165,7 @@ Partial Class frm_Main
         '
         'MniSaveAs
         '
-        Me.MniSaveAs.Image = Global.Payload.Images.disk
+        Me.MniSaveAs.Image = Global.QuickPy.My.Resources.Resources.disk
         Me.MniSaveAs.Name = "mni_SaveAs"
         Me.MniSaveAs.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
             Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
@@ -179,7 +179,7 @@ Partial Class frm_Main
         '
         'MniExit
         '
-        Me.MniExit.Image = Global.Payload.Images.door_out
+        Me.MniExit.Image = Global.QuickPy.My.Resources.Resources.door_out
         Me.MniExit.Name = "mni_Exit"
         Me.MniExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.F4), System.Windows.Forms.Keys)
         Me.MniExit.Size = New System.Drawing.Size(248, 22)
@@ -194,7 +194,7 @@ Partial Class frm_Main
         '
         'MniRun
         '
-        Me.MniRun.Image = Global.Payload.Images.control_play_blue
+        Me.MniRun.Image = Global.QuickPy.My.Resources.Resources.control_play_blue
         Me.MniRun.Name = "mni_Run"
         Me.MniRun.ShortcutKeys = System.Windows.Forms.Keys.F5
         Me.MniRun.Size = New System.Drawing.Size(241, 22)
@@ -207,7 +207,7 @@ Partial Class frm_Main
         '
         'MniConfigureImportPaths
         '
-        Me.MniConfigureImportPaths.Image = Global.Payload.Images.cog
+        Me.MniConfigureImportPaths.Image = Global.QuickPy.My.Resources.Resources.cog
         Me.MniConfigureImportPaths.Name = "mni_ConfigureImportPaths"
         Me.MniConfigureImportPaths.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
         Me.MniConfigureImportPaths.Size = New System.Drawing.Size(241, 22)
@@ -223,7 +223,7 @@ Partial Class frm_Main
         '
         'MniAbout
         '
-        Me.MniAbout.Image = Global.Payload.Images.information
+        Me.MniAbout.Image = Global.QuickPy.My.Resources.Resources.information
         Me.MniAbout.Name = "mni_About"
         Me.MniAbout.Size = New System.Drawing.Size(107, 22)
         Me.MniAbout.Text = "About"
@@ -259,7 +259,7 @@ Partial Class frm_Main
         Me.BtnCancel.BackColor = System.Drawing.SystemColors.Control
         Me.BtnCancel.DropDownButtonWidth = 0
         Me.BtnCancel.Enabled = False
-        Me.BtnCancel.Image = Global.Payload.Images.cancel
+        Me.BtnCancel.Image = Global.QuickPy.My.Resources.Resources.cancel
         Me.BtnCancel.ImageTransparentColor = System.Drawing.Color.Transparent
         Me.BtnCancel.Name = "btn_Cancel"
         Me.BtnCancel.Size = New System.Drawing.Size(64, 20)
