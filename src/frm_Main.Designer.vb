@@ -27,7 +27,7 @@ Partial Class frm_Main
         Me.PnlTop = New MKNetLib.ctl_MKPanel()
         Me.fctb = New FastColoredTextBoxNS.FastColoredTextBox()
         Me.Splitter = New MKNetLib.ctl_MKSplitter(Me.components)
-        Me.PnlInput = New MKNetLib.ctl_MKPanel()
+        Me.PnlOutput = New MKNetLib.ctl_MKPanel()
         Me.TxbOutput = New MKNetLib.ctl_MKTextBox()
         Me.MnsMain = New System.Windows.Forms.MenuStrip()
         Me.MniFile = New System.Windows.Forms.ToolStripMenuItem()
@@ -49,7 +49,7 @@ Partial Class frm_Main
         Me.TslblStatus = New System.Windows.Forms.ToolStripStatusLabel()
         Me.BtnCancel = New System.Windows.Forms.ToolStripSplitButton()
         Me.PnlTop.SuspendLayout()
-        Me.PnlInput.SuspendLayout()
+        Me.PnlOutput.SuspendLayout()
         Me.MnsMain.SuspendLayout()
         Me.CmsOutput.SuspendLayout()
         Me.StatusStrip.SuspendLayout()
@@ -98,15 +98,15 @@ Partial Class frm_Main
         Me.Splitter.TabStop = False
         Me.Splitter.TipText = Nothing
         '
-        'PnlInput
+        'PnlOutput
         '
-        Me.PnlInput.Controls.Add(Me.TxbOutput)
-        Me.PnlInput.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.PnlInput.Location = New System.Drawing.Point(0, 351)
-        Me.PnlInput.Name = "Ctl_MKPanel1"
-        Me.PnlInput.Size = New System.Drawing.Size(784, 189)
-        Me.PnlInput.TabIndex = 3
-        Me.PnlInput.TipText = Nothing
+        Me.PnlOutput.Controls.Add(Me.TxbOutput)
+        Me.PnlOutput.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.PnlOutput.Location = New System.Drawing.Point(0, 351)
+        Me.PnlOutput.Name = "Ctl_MKPanel1"
+        Me.PnlOutput.Size = New System.Drawing.Size(784, 189)
+        Me.PnlOutput.TabIndex = 3
+        Me.PnlOutput.TipText = Nothing
         '
         'TxbOutput
         '
@@ -272,7 +272,7 @@ Partial Class frm_Main
         Me.ClientSize = New System.Drawing.Size(784, 562)
         Me.Controls.Add(Me.PnlTop)
         Me.Controls.Add(Me.Splitter)
-        Me.Controls.Add(Me.PnlInput)
+        Me.Controls.Add(Me.PnlOutput)
         Me.Controls.Add(Me.StatusStrip)
         Me.Controls.Add(Me.MnsMain)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -280,8 +280,8 @@ Partial Class frm_Main
         Me.Name = "frm_Main"
         Me.Text = "QuickPy IDE"
         Me.PnlTop.ResumeLayout(False)
-        Me.PnlInput.ResumeLayout(False)
-        Me.PnlInput.PerformLayout()
+        Me.PnlOutput.ResumeLayout(False)
+        Me.PnlOutput.PerformLayout()
         Me.MnsMain.ResumeLayout(False)
         Me.MnsMain.PerformLayout()
         Me.CmsOutput.ResumeLayout(False)
@@ -293,7 +293,7 @@ Partial Class frm_Main
     End Sub
     Friend WithEvents PnlTop As MKNetLib.ctl_MKPanel
     Friend WithEvents Splitter As MKNetLib.ctl_MKSplitter
-    Friend WithEvents PnlInput As MKNetLib.ctl_MKPanel
+    Friend WithEvents PnlOutput As MKNetLib.ctl_MKPanel
     Friend WithEvents TxbOutput As MKNetLib.ctl_MKTextBox
     Friend WithEvents MnsMain As System.Windows.Forms.MenuStrip
     Friend WithEvents MniFile As System.Windows.Forms.ToolStripMenuItem

@@ -105,7 +105,7 @@ Public Class frm_Main
 
     Dim sys_FuncOutput As String
 
-    Private Sub oTickHnd(ByVal sender As Object, ByVal e As MyEvtArgs(Of String))
+    Private Sub sw_StringWritten(ByVal sender As Object, ByVal e As MyEvtArgs(Of String))
         ' Raised from the writer on the worker thread. The text is only copied into the output box
         ' after the worker has ended.
         sys_FuncOutput &= e.Value
@@ -130,7 +130,7 @@ Public Class frm_Main
 
         TxbOutput.Clear()
         sys_OrgCommandCount = Math.Max(0, System_Paths.Split(vbCr).Length - 1)
-        secs_Cancelled = False
+        sys_Cancelled = False
         sys_FuncOutput = ""
         sys_Code = System_Paths() & fctb.Text
 
@@ -143,7 +143,7 @@ Public Class frm_Main
         ' called on each pass until the thread ends.
         Do While worker.IsAlive
             Application.DoEvents()
-            If secs_Cancelled = True Then
+            If sys_Cancelled = True Then
                 worker.Abort()
             End If
         Loop
@@ -172,7 +172,7 @@ Public Class frm_Main
         ' prepare for threadstream
         Output = New System.IO.MemoryStream()
         sw = New EventRaisingStreamWriter(Output)
-        AddHandler sw.StringWritten, AddressOf oTickHnd
+        AddHandler sw.StringWritten, AddressOf sw_StringWritten
 
         ' set IO Steering: IronPython 3 writes the script's output to the stream, so it gets the
         ' writer's own stream, which raises StringWritten with what is written.
@@ -193,10 +193,10 @@ Public Class frm_Main
                 engine.Runtime.Shutdown()
             End Try
 
-        Catch synize As Microsoft.Scripting.SyntaxErrorException
+        Catch excSyntax As Microsoft.Scripting.SyntaxErrorException
             ' Subtracts the prepended lines so the reported line matches the editor.
-            sys_FuncOutput = sys_FuncOutput & vbNewLine & "Error in line " & (synize.Line - sys_OrgCommandCount) & vbNewLine
-            sys_FuncOutput &= synize.Message
+            sys_FuncOutput = sys_FuncOutput & vbNewLine & "Error in line " & (excSyntax.Line - sys_OrgCommandCount) & vbNewLine
+            sys_FuncOutput &= excSyntax.Message
         Catch exc1 As IronPython.Runtime.UnboundNameException
             sys_FuncOutput &= exc1.Message & vbNewLine
         Catch exc As System.Exception
@@ -212,7 +212,7 @@ Public Class frm_Main
     End Sub
 
 
-    Private Sub Manual_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles fctb.KeyDown
+    Private Sub fctb_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles fctb.KeyDown
         ' Ctrl+Enter runs the script. SuppressKeyPress keeps the newline out of the editor. While a
         ' script runs the menu is disabled, and the key starts no second run.
         Select Case e.Control
@@ -438,10 +438,10 @@ Public Class frm_Main
     ''' <summary>
     ''' Written by the cancel click and read by the wait loop, both on the UI thread.
     ''' </summary>
-    Dim secs_Cancelled As Boolean = False
+    Dim sys_Cancelled As Boolean = False
 
     Private Sub btn_Cancel_Click(sender As System.Object, e As System.EventArgs) Handles BtnCancel.ButtonClick
-        secs_Cancelled = True
+        sys_Cancelled = True
 
 
     End Sub
