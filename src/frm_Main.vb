@@ -63,7 +63,7 @@ Public Class frm_Main
         sys_Settings.SetValue("SearchPaths", _Pad)
 
         ' call save Method
-        Dim r = sys_Settings.Save_Immediately(cls_MKFileSupport.Get_SpecialFolder(System.Environment.SpecialFolder.ApplicationData) & "\QuickPy.json")
+        sys_Settings.Save_Immediately(cls_MKFileSupport.Get_SpecialFolder(System.Environment.SpecialFolder.ApplicationData) & "\QuickPy.json")
 
     End Sub
 
@@ -186,7 +186,7 @@ Public Class frm_Main
         ' execute
         Try
             Try
-                Dim result = engine.Execute(sys_Code)
+                engine.Execute(sys_Code)
             Finally
                 ' IronPython 3 buffers a line that is not ended; shutting the runtime down writes it
                 ' out before any error text is added.
@@ -352,9 +352,8 @@ Public Class frm_Main
 
     Private Sub mni_About_Click(sender As System.Object, e As System.EventArgs) Handles MniAbout.Click
         Dim frmAbout As New frm_About
-        Dim sRes As DialogResult
 
-        sRes = frmAbout.ShowDialog()
+        frmAbout.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -407,10 +406,7 @@ Public Class frm_Main
     End Sub
 
     Private Sub mni_New_Click(sender As System.Object, e As System.EventArgs) Handles MniNew.Click
-        Dim u As DialogResult
-
-        u = Check_on_Save()
-        If u = Windows.Forms.DialogResult.Cancel Then
+        If Check_on_Save() = Windows.Forms.DialogResult.Cancel Then
             ' any action cancelled
             Exit Sub
 
